@@ -248,7 +248,7 @@ Public Class Main
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         On Error Resume Next
         MakeADir(tBase.Text)
-        Process.Start(tBase.Text)
+        OPEN_ON_DESKTOP(tBase.Text)
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
