@@ -314,6 +314,9 @@ Public Class Main
                 fl = ""
                 fl = program.MainModule.FileName
                 NewProcess(proc_id, proc_name, fl, False)
+                ' NewProcess stamps the clock of its own moment, which may already be the next
+                ' second; the sweep below needs this tick's stamp.
+                Programs(ProcessExists(proc_id, proc_name)).DetectedAtSeconds = run_counter
             Else
                 ' Restamping a known process keeps it alive in the sweep below.
                 Programs(pi).DetectedAtSeconds = run_counter

@@ -32,12 +32,11 @@ Public Class MainTests
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
     End Sub
 
-    Private Function Start() As Main
+    Private Sub Start()
         If form IsNot Nothing Then form.Dispose()
         form = Global.Log_Executed_Programs.My.MyProject.Forms.Main
         form.Show()
-        Return form
-    End Function
+    End Sub
 
     Private Function WaitFor(condition As Func(Of Boolean), Optional seconds As Double = 10) As Boolean
         Dim until As Date = Date.Now.AddSeconds(seconds)
@@ -76,6 +75,14 @@ Public Class MainTests
         Answer(Nothing, "No")
         form.Button2.PerformClick()
     End Sub
+
+    ''' <summary>Runs a short program while the timer ticks, until a tick has seen it end.</summary>
+    Private Function RunToEnd() As Process
+        Dim child As Process = Process.Start("sleep", "1.5")
+        WaitFor(Function() child.HasExited)
+        WaitFor(Function() False, 1.5)
+        Return child
+    End Function
 
     Private Shared Function Shows(list As ListBox, text As String) As Boolean
         Return list.Items.Cast(Of Object).Any(Function(item) item.ToString().Contains(text))
@@ -117,10 +124,7 @@ Public Class MainTests
         Start()
         form.chkLogOpening.Checked = False
         form.chkLogClosing.Checked = False
-        Dim child As Process = Process.Start("sleep", "1")
-        child.WaitForExit()
-
-        WaitFor(Function() False, 2.5)
+        Dim child As Process = RunToEnd()
 
         Assert.False(Shows(form.NEWEXEC, "[id:" & child.Id & "]"))
     End Sub
@@ -135,7 +139,7 @@ Public Class MainTests
         Assert.Equal({"Notice"}, Answered)
         Assert.True(WaitFor(Function() File.Exists(Opened)))
         Assert.Equal("Logging Enabled", form.lStatus.Text)
-        Dim child As Process = Process.Start("sleep", "1")
+        Dim child As Process = Process.Start("sleep", "2")
         Assert.True(WaitFor(Function() Logged().Contains(" " & child.Id & " Closed sleep ")))
         Assert.Contains(" " & child.Id & " Executed sleep ", Logged())
         Assert.True(Shows(form.RESULTS, "LOGGED: "))
@@ -164,7 +168,7 @@ Public Class MainTests
         form.chkDaily.Checked = True
         form.chkProcessID.Checked = False
         StartLogging()
-        Dim child As Process = Process.Start("sleep", "1")
+        Dim child As Process = Process.Start("sleep", "2")
 
         Dim csv As String = Path.Combine(Folder, Format(Now, "yyyyMMdd") & ".csv")
         Assert.True(WaitFor(Function() File.Exists(csv) AndAlso File.ReadAllText(csv).Contains("Closed, sleep, ")))
@@ -181,7 +185,7 @@ Public Class MainTests
 
         Assert.Equal("Stopped", form.lStatus.Text)
         Assert.EndsWith("Logging Paused.", form.RESULTS.Items(0).ToString())
-        Dim child As Process = Process.Start("sleep", "1")
+        Dim child As Process = Process.Start("sleep", "2")
         Assert.True(WaitFor(Function() Shows(form.NEWEXEC, "Closed = sleep [id:" & child.Id & "]")))
         Assert.DoesNotContain("sleep", Logged())
     End Sub
@@ -222,9 +226,7 @@ Public Class MainTests
         Assert.Equal("SlEe<<<###>>>", File.ReadAllText(ExclusionFile))
 
         StartLogging()
-        Dim child As Process = Process.Start("sleep", "1")
-        child.WaitForExit()
-        WaitFor(Function() False, 2.5)
+        Dim child As Process = RunToEnd()
         Assert.False(Shows(form.NEWEXEC, "[id:" & child.Id & "]"))
         Assert.DoesNotContain("sleep", Logged())
 
