@@ -1,8 +1,6 @@
 Module Obrilin
 
     Public Const APP_NAME As String = "Log Executed Programs"
-    Public Const APP_DESCRIPTION As String = "Logs the programs that start and close on this computer to .txt or .csv files."
-    Public Const ORDERING_URL As String = "https://brightfieldtools.example"
     Public Const IS_TRIAL_VERSION As Boolean = True
 
     Public Sub INIT_OBRILIN()
@@ -10,12 +8,12 @@ Module Obrilin
 
         Main.Text = APP_NAME
         Main.lblTITLE.Text = APP_NAME
-        Main.lblShortDesc.Text = APP_DESCRIPTION
+        Main.lblShortDesc.Text = "Logs the programs that start and close on this computer to .txt or .csv files."
 
     End Sub
 
     Public Sub OPEN_ORDERING_URL()
-        OPEN_ON_DESKTOP(ORDERING_URL)
+        OPEN_ON_DESKTOP(Main.lblURL.Text)
     End Sub
 
     ''' <summary>
@@ -44,10 +42,11 @@ Module Obrilin
     End Sub
 
     ''' <summary>
-    ''' Whole seconds since 2000, so the count does not start again at midnight.
+    ''' Whole seconds since 2000 (UTC), so the count starts again neither at midnight nor when
+    ''' the clock is put back for winter time.
     ''' </summary>
     Public Function Seconds_Counter() As Long
-        Return DateDiff(DateInterval.Second, #1/1/2000#, Now)
+        Return DateDiff(DateInterval.Second, #1/1/2000#, Date.UtcNow)
     End Function
 
     Public Sub MakeADir(dir As String)
