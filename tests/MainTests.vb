@@ -70,9 +70,9 @@ Public Class MainTests
         answerer.Start()
     End Sub
 
-    Private Sub StartLogging()
+    Private Sub StartLogging(Optional notice As String = "No")
         form.tBase.Text = Folder & "\"
-        Answer(Nothing, "No")
+        Answer(Nothing, notice)
         form.Button2.PerformClick()
     End Sub
 
@@ -132,9 +132,7 @@ Public Class MainTests
     <Fact>
     Public Sub StartLogging_AfterTheNoticeWritesEachLaterStartToTheLogFile()
         Start()
-        form.tBase.Text = Folder & "\"
-        Answer(Nothing, "Yes")
-        form.Button2.PerformClick()
+        StartLogging("Yes")
 
         Assert.Equal({"Notice"}, Answered)
         Assert.True(WaitFor(Function() File.Exists(Opened)))
