@@ -120,6 +120,22 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub Monitor_KeepsProgramsFoundAsTheSecondTurnsRunning()
+        Start()
+        form.tmrLog.Enabled = False
+        Dim children As List(Of Process) = Enumerable.Range(1, 20).Select(Function(n) Process.Start("sleep", "5")).ToList()
+        Dim second As Long = Seconds_Counter()
+        Do While Seconds_Counter() = second
+        Loop
+        ' The tick starts just before the next second, so the new programs are found on both sides of it.
+        Threading.Thread.Sleep(960)
+        GetType(Main).GetMethod("tmrLog_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.tmrLog, EventArgs.Empty})
+
+        Assert.True(children.All(Function(child) Shows(form.NEWEXEC, "Executed = sleep [id:" & child.Id & "]")))
+        Assert.False(Shows(form.NEWEXEC, "Closed = sleep"))
+    End Sub
+
+    <Fact>
     Public Sub Monitor_ShowsNeitherLineWhileTheirBoxesAreUnticked()
         Start()
         form.chkLogOpening.Checked = False
