@@ -205,6 +205,7 @@ Public Class Main
 
         e.Graphics.FillRectangle(b, monitorList.left - i, monitorList.top - i, _
             monitorList.clientRectangle.width + i * 2, monitorList.clientRectangle.height + i * 2)
+        b.Dispose()
 
     End Sub
 
