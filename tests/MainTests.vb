@@ -92,8 +92,8 @@ Public Class MainTests
         Return String.Join("", Directory.GetFiles(Folder).Select(Function(f) File.ReadAllText(f)))
     End Function
 
-    Private Shared Sub Raise(target As Object, handler As String)
-        target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    Private Shared Sub Raise(target As Object, handler As String, ParamArray args As Object())
+        target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
     End Sub
 
     <Fact>
@@ -129,7 +129,7 @@ Public Class MainTests
         Loop
         ' The tick starts just before the next second, so the new programs are found on both sides of it.
         Threading.Thread.Sleep(960)
-        GetType(Main).GetMethod("tmrLog_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.tmrLog, EventArgs.Empty})
+        Raise(form, "tmrLog_Tick", form.tmrLog, EventArgs.Empty)
 
         Assert.True(children.All(Function(child) Shows(form.NEWEXEC, "Executed = sleep [id:" & child.Id & "]")))
         Assert.False(Shows(form.NEWEXEC, "Closed = sleep"))
@@ -259,11 +259,11 @@ Public Class MainTests
         Assert.False(form.Visible)
         Assert.True(form.NotifyIcon1.Visible)
 
-        Raise(form.NotifyIcon1, "OnDoubleClick")
+        Raise(form.NotifyIcon1, "OnDoubleClick", EventArgs.Empty)
         Assert.True(form.Visible)
         Assert.False(form.NotifyIcon1.Visible)
 
-        Raise(form.RESULTS, "OnDoubleClick")
+        Raise(form.RESULTS, "OnDoubleClick", EventArgs.Empty)
         Assert.False(form.Visible)
     End Sub
 
