@@ -112,7 +112,7 @@ Public Class Main
         OPEN_ORDERING_URL()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ORDERBUTTON.Click
+    Private Sub ORDERBUTTON_Click(sender As Object, e As EventArgs) Handles ORDERBUTTON.Click
         OPEN_ORDERING_URL()
     End Sub
 
@@ -225,7 +225,7 @@ Public Class Main
         ShowInTaskbar = False
     End Sub
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         SendToTray()
     End Sub
 
