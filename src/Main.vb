@@ -73,17 +73,17 @@ Public Class Main
 
     Sub ListRunningPrograms()
         On Error Resume Next
-        Dim short_file As String
+        Dim full_path As String
 
-        short_file = ""
+        full_path = ""
 
         Dim programList As Process() = Process.GetProcesses()
 
         For Each program As Process In programList
 
-            short_file = ""
-            short_file = program.MainModule.FileName
-            NewProcess(program.Id, program.ProcessName, short_file, True)
+            full_path = ""
+            full_path = program.MainModule.FileName
+            NewProcess(program.Id, program.ProcessName, full_path, True)
 
         Next
 
