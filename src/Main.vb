@@ -44,10 +44,10 @@ Public Class Main
 
         tmrLog.Enabled = True
 
-        LoadReplacements1()
+        LoadExclusions()
     End Sub
 
-    Public Sub LoadReplacements1()
+    Public Sub LoadExclusions()
         On Error Resume Next
 
         If Not File.Exists(chkFile1) Then
@@ -637,11 +637,11 @@ clearProgNow:
         End If
 
         R.Items.Add(temp_string)
-        SaveReplacements1()
+        SaveExclusions()
 
     End Sub
 
-    Sub SaveReplacements1()
+    Sub SaveExclusions()
         On Error Resume Next
 
         Dim contents As String = ""
@@ -649,7 +649,7 @@ clearProgNow:
 
         If R.Items.Count > 0 Then
             For x = 0 To R.Items.Count - 1
-                ' A separator follows every entry, including the last. LoadReplacements1 skips the
+                ' A separator follows every entry, including the last. LoadExclusions skips the
                 ' resulting empty piece.
                 contents &= R.Items(x).ToString & "<<<###>>>"
             Next
@@ -664,10 +664,10 @@ clearProgNow:
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        DeleteSelected2()
+        DeleteSelectedExclusion()
     End Sub
 
-    Sub DeleteSelected2()
+    Sub DeleteSelectedExclusion()
         On Error Resume Next
 
         Dim temp_string As String
@@ -680,7 +680,7 @@ clearProgNow:
 
         R.Items.RemoveAt(R.SelectedIndex)
 
-        SaveReplacements1()
+        SaveExclusions()
 
     End Sub
 
