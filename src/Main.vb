@@ -75,8 +75,6 @@ Public Class Main
         On Error Resume Next
         Dim full_path As String
 
-        full_path = ""
-
         Dim programList As Process() = Process.GetProcesses()
 
         For Each program As Process In programList
@@ -93,12 +91,9 @@ Public Class Main
 
     Function NextEmptyProcess() As Integer
 
-        Dim sp As Integer = 1
-        Dim up As Integer = UBound(Programs)
-
         ' Slot 0 is never handed out by this loop, and 0 is returned when all 1999 slots are
         ' taken.
-        For cou = sp To up
+        For cou = 1 To UBound(Programs)
             If Programs(cou).ID = 0 Then
                 Return cou
             End If
@@ -197,14 +192,13 @@ Public Class Main
 
         Dim b As Brush
         Dim i As Integer = 2
-        Dim monitorList As Object = NEWEXEC
 
         ' NEWEXEC has no border, so a 2-pixel band in its own back colour is painted around it on
         ' the form.
-        b = New SolidBrush(monitorList.backcolor)
+        b = New SolidBrush(NEWEXEC.BackColor)
 
-        e.Graphics.FillRectangle(b, monitorList.left - i, monitorList.top - i, _
-            monitorList.clientRectangle.width + i * 2, monitorList.clientRectangle.height + i * 2)
+        e.Graphics.FillRectangle(b, NEWEXEC.Left - i, NEWEXEC.Top - i, _
+            NEWEXEC.ClientRectangle.Width + i * 2, NEWEXEC.ClientRectangle.Height + i * 2)
         b.Dispose()
 
     End Sub
@@ -326,9 +320,8 @@ Public Class Main
         Next
 
         Dim x As Integer
-        Dim upper As Integer = UBound(Programs)
 
-        For x = 1 To upper
+        For x = 1 To UBound(Programs)
             If Programs(x).ID > 0 Then
                 ' Mark-and-sweep: every live process found this tick got this tick's exact stamp,
                 ' so any occupied slot still holding an older stamp is treated as closed.
@@ -549,7 +542,6 @@ clearProgNow:
         Dim extn As String
         Dim file_name As String = ""
         Dim dir As String
-        Dim msg As String
 
         dir = tBase.Text & "\"
         extn = "txt"
@@ -570,7 +562,6 @@ clearProgNow:
             file_name = Date_String() & "_" & Hour_String()
         End If
 
-        msg = ""
         file_name &= "." & extn
         dir &= file_name
 
@@ -585,9 +576,8 @@ clearProgNow:
         End If
 
         Dim x As Integer
-        Dim upper As Integer = UBound(Programs)
 
-        For x = 1 To upper
+        For x = 1 To UBound(Programs)
             If Programs(x).ID = pID Then
                 If I(pName) = I(Programs(x).ProcessName) Then
                     Return x
